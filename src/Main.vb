@@ -12,7 +12,7 @@ Public Class Main
     Public Const debugfirma As String = "MyMELVIFEN-Editing"
     Public Const debugprodukt As String = "MELVIFEN-DB-Editor"
 
-    Dim Database As New Database 'database editing object
+    Dim Database As New FifaDatabase 'database editing object
 
     Public progressbarmaximum As Integer = 10 'max progressbar value
     Public progressbaraddvalue As Integer = 1 'value which is added to the progressbar
@@ -66,7 +66,7 @@ Public Class Main
     Dim ofdimportant As Object
     Dim myfhlfifadir As Object
     Private Sub Load_MainForm(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
-        Me.Text = xorString(New Byte() {126, 68, 8, 79, 30, 56, 30, 79, 56, 1, 8, 10, 79, 68, 56}) + debugversion.Replace(xorString(New Byte() {87}), "") + xorString(New Byte() {85, 84, 85, 56, 10, 10})
+        Me.Text = xorString(New Byte() {126, 68, 8, 79, 30, 56, 30, 79, 56, 1, 8, 10, 79, 68, 56}) + Replace(debugversion, xorString(New Byte() {87}), "") + xorString(New Byte() {85, 84, 85, 56, 10, 10})
         Dim ofdrootorner As Object
 
         Try
@@ -330,7 +330,7 @@ Public Class Main
     End Sub
 
     Private Sub AboutToolStripMenuItem1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles AboutToolStripMenuItem1.Click
-        My.Forms.mabout.ShowDialog()
+        My.Forms.About.ShowDialog()
     End Sub
 #End Region
 
