@@ -240,7 +240,7 @@ Public Class FifaDatabase
             Next
         Next
         Dim arealength As Integer = CInt(area.Length)
-        area.SetLength((arealength + 7) \ 8 * 8)
+        area.SetLength(((arealength + 7) \ 8) * 8)
 
         Dim head() As Byte = CType(t.header.Clone(), Byte())
         BitConverter.GetBytes(arealength).CopyTo(head, 12)

@@ -207,6 +207,7 @@ Public Class Main
         Next
     End Sub 'add items to tab listbox
     Private Sub Get_Element(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles TabShowBox.CellEndEdit
+        If e.RowIndex = TabShowBox.NewRowIndex Then BeginInvoke(New DataGridViewCellEventHandler(AddressOf Get_Element), sender, e) : Return 'Mono ends the edit before the new row takes its value
         Try
             Dim value As Object = TabShowBox.Rows(e.RowIndex).Cells(e.ColumnIndex).Value
             If TabShowBox.Rows.Count > Database.tbsettings(Database.sortorder(TabListBox.SelectedIndex)).inhaltanzahl + 1 Then
