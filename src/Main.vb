@@ -237,6 +237,7 @@ Public Class Main
         Dim d As Integer
         Dim Daten()() As Object
         Dim TabShowSelTab As Integer = TabListBox.SelectedIndex
+        TabShowBox.CurrentCell = Nothing 'Mono drops the last row added below while the new row is current
         TabShowBox.Columns.Clear()
         d = 0
         For d = 0 To Database.tbsettings(Database.sortorder(TabShowSelTab)).feldanzahl - 1

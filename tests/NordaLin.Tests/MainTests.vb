@@ -61,6 +61,9 @@ Public Class MainTests
         Dim main As NordaLin.Main = ShowTable(file, "players")
         EditCell(main.TabShowBox, 3, Column(main.TabShowBox, "playerid"), "9")
         Assert.Equal(3, main.TabShowBox.Rows(3).Cells(5).Value) 'the hidden row number
+        main.TabListBox.SelectedItem = "playernames"
+        main.TabListBox.SelectedItem = "players"
+        Assert.Equal("9", main.TabShowBox.Rows(3).Cells(4).Value)
         MessageOf(main.SaveDatabaseToolStripMenuItem)
         Dim saved As NordaLin.FifaDatabase = Reopen(file)
         Assert.Equal({"1", "2", "7", "9"}, Enumerable.Range(0, 4).Select(Function(r) saved.getelement(1, 4, r)))
