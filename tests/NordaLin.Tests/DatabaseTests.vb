@@ -18,40 +18,37 @@ Public Class DatabaseTests
         Assert.Equal("0.5", db.getelement(2, 1, 0))
     End Sub
 
+    Private Function SavedAfter(ByVal change As Action(Of NordaLin.FifaDatabase)) As Byte()
+        Dim file As String = SampleCopy()
+        Dim db As NordaLin.FifaDatabase = Reopen(file)
+        change(db)
+        db.savedb()
+        Return IO.File.ReadAllBytes(file)
+    End Function 'the saved file's bytes after the change
+
     <Fact>
     Public Sub SavingUnchangedGivesTheSameFile()
-        Dim file As String = SampleCopy()
-        Reopen(file).savedb()
-        Assert.Equal(IO.File.ReadAllBytes("data/sample_db.db"), IO.File.ReadAllBytes(file))
+        Assert.Equal(IO.File.ReadAllBytes("data/sample_db.db"), SavedAfter(Sub(db)
+                                                                           End Sub))
     End Sub
 
     <Fact>
     Public Sub EditedValuesAreSaved()
-        Dim file As String = SampleCopy()
-        Dim db As NordaLin.FifaDatabase = Reopen(file)
-        db.addentry("90", 1, 3, 0)
-        db.addentry("Rivaldo", 1, 1, 0)
-        db.addentry("Tnord", 0, 1, 0) 'a compressed string, encoded with the table's tree
-        db.savedb()
-        Assert.Equal(IO.File.ReadAllBytes("data/saved_edit.db"), IO.File.ReadAllBytes(file))
+        Assert.Equal(IO.File.ReadAllBytes("data/saved_edit.db"), SavedAfter(Sub(db)
+                                                                            db.addentry("90", 1, 3, 0)
+                                                                            db.addentry("Rivaldo", 1, 1, 0)
+                                                                            db.addentry("Tnord", 0, 1, 0) 'a compressed string, encoded with the table's tree
+                                                                        End Sub))
     End Sub
 
     <Fact>
     Public Sub AnAddedRowIsSavedWithDefaults()
-        Dim file As String = SampleCopy()
-        Dim db As NordaLin.FifaDatabase = Reopen(file)
-        db.addentry("9", 1, 4, 3)
-        db.savedb()
-        Assert.Equal(IO.File.ReadAllBytes("data/saved_add.db"), IO.File.ReadAllBytes(file))
+        Assert.Equal(IO.File.ReadAllBytes("data/saved_add.db"), SavedAfter(Sub(db) db.addentry("9", 1, 4, 3)))
     End Sub
 
     <Fact>
     Public Sub ADeletedRowIsSavedWithoutIt()
-        Dim file As String = SampleCopy()
-        Dim db As NordaLin.FifaDatabase = Reopen(file)
-        db.deleterow(1, 1)
-        db.savedb()
-        Assert.Equal(IO.File.ReadAllBytes("data/saved_delete.db"), IO.File.ReadAllBytes(file))
+        Assert.Equal(IO.File.ReadAllBytes("data/saved_delete.db"), SavedAfter(Sub(db) db.deleterow(1, 1)))
     End Sub
 
     <Fact>
