@@ -217,6 +217,8 @@ Public Class FifaDatabase
         Dim recs(allocated * size - 1) As Byte
         Dim area As New MemoryStream
         area.Write(t.tree, 0, t.tree.Length)
+        Dim codes As New Dictionary(Of Byte, String) 'the code of each byte in the table's tree, none for raw strings
+        If t.tree.Length > 0 Then treecodes(t.tree, 0, "", codes)
         Dim ordered() As DbColumn = t.fields.OrderBy(Function(x) x.startposition).ToArray()
         For r = 0 To t.inhaltanzahl - 1
             For Each f In ordered
@@ -234,7 +236,7 @@ Public Class FifaDatabase
                             setbits(recs, r * size, f.startposition, 32, &HFFFFFFFFL)
                         Else
                             setbits(recs, r * size, f.startposition, 32, area.Length)
-                            writestring(area, f, r, t.tree)
+                            writestring(area, f, r, codes)
                         End If
                 End Select
             Next
@@ -288,18 +290,16 @@ Public Class FifaDatabase
         Return Encoding.UTF8.GetString(output.ToArray())
     End Function 'decodes one compressed string; bits gets its code bits
 
-    Private Sub writestring(ByVal area As MemoryStream, ByVal f As DbColumn, ByVal r As Integer, ByVal tree() As Byte)
+    Private Sub writestring(ByVal area As MemoryStream, ByVal f As DbColumn, ByVal r As Integer, ByVal codes As Dictionary(Of Byte, String))
         Dim text() As Byte = Encoding.UTF8.GetBytes(CStr(f.inhalt(r)))
         If f.typeid = 14 Then area.WriteByte(CByte(text.Length \ 256))
         area.WriteByte(CByte(text.Length Mod 256))
-        If tree.Length = 0 Then
+        If codes.Count = 0 Then
             area.Write(text, 0, text.Length)
             Return
         End If
         Dim bits As String = f.oldcompressedstringbits(r)
         If Not f.inhalt(r) = f.oldcompressedstring(r) Then 'edited: encode with the table's tree
-            Dim codes As New Dictionary(Of Byte, String)
-            treecodes(tree, 0, "", codes)
             bits = String.Concat(text.Select(Function(c) If(codes.ContainsKey(c), codes(c), codes(32))))
         End If
         Dim packed(bits.Length \ 8) As Byte
