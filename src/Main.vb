@@ -212,13 +212,13 @@ Public Class Main
             Dim value As Object = TabShowBox.Rows(e.RowIndex).Cells(e.ColumnIndex).Value
             If TabShowBox.Rows.Count > Database.tbsettings(Database.sortorder(TabListBox.SelectedIndex)).inhaltanzahl + 1 Then
                 If e.RowIndex > 0 Then
-                    TabShowBox.Rows(e.RowIndex).Cells(xorString(New Byte() {25, 31, 28, 28, 28, 41, 27, 58, 18, 40, 39, 49, 39})).Value = TabShowBox.Rows(e.RowIndex - 1).Cells(xorString(New Byte() {25, 31, 28, 28, 28, 41, 27, 58, 18, 40, 39, 49, 39})).Value + 1
+                    TabShowBox.Rows(e.RowIndex).Cells(xorString(New Byte() {25, 31, 28, 28, 28, 41, 27, 58, 18, 40, 39, 49, 39})).Value = Database.tbsettings(Database.sortorder(TabListBox.SelectedIndex)).inhaltanzahl
                 Else
                     TabShowBox.Rows(e.RowIndex).Cells(xorString(New Byte() {25, 31, 28, 28, 28, 41, 27, 58, 18, 40, 39, 49, 39})).Value = 0
                 End If
 
             End If
-            Database.addentry(value, TabListBox.SelectedIndex, e.ColumnIndex, e.RowIndex)
+            Database.addentry(value, TabListBox.SelectedIndex, e.ColumnIndex, TabShowBox.Rows(e.RowIndex).Cells(xorString(New Byte() {25, 31, 28, 28, 28, 41, 27, 58, 18, 40, 39, 49, 39})).Value)
         Catch
 
         End Try
@@ -586,7 +586,7 @@ Public Class Main
 #Region "MenuStrip Deletion Row"
     Private Sub DeleteRow(ByVal sender As Object, ByVal e As EventArgs) Handles DeleteActivatedRowToolStripMenuItem.Click
         Try
-            Database.deleterow(TabListBox.SelectedIndex, TabShowBox.SelectedCells(0).RowIndex) 'deletes activated row
+            Database.deleterow(TabListBox.SelectedIndex, If(TabShowBox.SelectedCells(0).OwningRow.Cells(xorString(New Byte() {25, 31, 28, 28, 28, 41, 27, 58, 18, 40, 39, 49, 39})).Value, TabShowBox.SelectedCells(0).RowIndex)) 'deletes activated row
             Tab_Show(TabListBox)
         Catch
 

@@ -82,6 +82,22 @@ Public Class MainTests
     End Sub
 
     <Fact>
+    Public Sub AfterSortingEditAddAndDeleteReachTheirRecords()
+        Dim file As String = SampleCopy()
+        Dim main As NordaLin.Main = ShowTable(file, "players")
+        Dim grid As DataGridView = main.TabShowBox
+        grid.Sort(grid.Columns(Column(grid, "playerid")), ComponentModel.ListSortDirection.Descending) 'records 2, 1, 0
+        EditCell(grid, 0, Column(grid, "overallrating"), "50")
+        EditCell(grid, 3, Column(grid, "playerid"), "9")
+        grid.CurrentCell = grid.Rows(2).Cells(0)
+        main.DeleteActivatedRowToolStripMenuItem.PerformClick()
+        MessageOf(main.SaveDatabaseToolStripMenuItem)
+        Dim saved As NordaLin.FifaDatabase = Reopen(file)
+        Assert.Equal({"2", "7", "9"}, Enumerable.Range(0, saved.tbsettings(0).inhaltanzahl).Select(Function(r) saved.getelement(1, 4, r)))
+        Assert.Equal({"64", "50"}, Enumerable.Range(0, 2).Select(Function(r) saved.getelement(1, 3, r)))
+    End Sub
+
+    <Fact>
     Public Sub CountEntrysAndCountTables()
         Dim main As NordaLin.Main = ShowTable(SampleCopy(), "starratingboundaries")
         Assert.Equal("2", MessageOf(main.CountEntrysToolStripMenuItem))
