@@ -239,6 +239,7 @@ Public Class Main
         Dim TabShowSelTab As Integer = TabListBox.SelectedIndex
         TabShowBox.CurrentCell = Nothing 'Mono drops the last row added below while the new row is current
         TabShowBox.Columns.Clear()
+        If TabShowSelTab = -1 Then Return 'the list was refilled and no table is selected
         d = 0
         For d = 0 To Database.tbsettings(Database.sortorder(TabShowSelTab)).feldanzahl - 1
             TabShowBox.Columns.Add("" + Database.tbsettings(Database.sortorder(TabShowSelTab)).fields(Database.tbsettings(Database.sortorder(TabShowSelTab)).sortorder(d)).shortname, Database.tbsettings(Database.sortorder(TabShowSelTab)).fields(Database.tbsettings(Database.sortorder(TabShowSelTab)).sortorder(d)).name)
@@ -289,6 +290,8 @@ Public Class Main
             Catch
 
                 doafterloading()
+                OpenDatabaseToolStripMenuItem.Enabled = True 'not loaded: Save and Count stay off
+                Return
             End Try
             OpenDatabaseToolStripMenuItem.Enabled = True
             SaveDatabaseToolStripMenuItem.Enabled = True
@@ -462,7 +465,7 @@ Public Class Main
             TextWriter.WriteLine("")
             TextWriter.WriteLine("")
 
-            For tabuffirst = 0 To Database.tabanzahl 'every table repeat
+            For tabuffirst = 0 To Database.tabanzahl - 1 'every table repeat
                 TextWriter.WriteLine(xorString(New Byte() {118, 151, 244, 21, 218, 198}) + Database.tbsettings(Database.sortorder(tabuffirst)).name + xorString(New Byte() {13, 48}))
                 Dim columnnames As String = ""
                 Dim columntype As String = ""

@@ -44,6 +44,8 @@ Public Class MainTests
         Assert.Equal(4, grid.Rows.Count) 'three records and the row for a new one
         Assert.Equal({"157375", "Zidane", "201", "99", "7"}, Enumerable.Range(0, 5).Select(Function(c) grid.Rows(2).Cells(c).Value))
         Assert.True(main.DeleteActivatedRowToolStripMenuItem.Enabled And main.CountEntrysToolStripMenuItem.Enabled And main.GetDateFromIntegerToolStripMenuItem.Enabled And main.SearchTextBox.Enabled)
+        main.TabListBox.SelectedIndex = -1 'as the refill of the list after a save does on Windows
+        Assert.False(grid.Visible)
     End Sub
 
     <Fact>
