@@ -49,10 +49,10 @@ Public Class Main
         ProgressBar.Maximum = progressbarmaximum
         ProgressBar.Value = 0
     End Sub
-    Private Sub beiladen_wahrend_aktion(ByVal a As String)
+    Private Sub beiladen_wahrend_aktion(ByVal text As String)
         Try
             ProgressBar.Value += progressbaraddvalue
-            ProgressbarTextLabel.Text = a
+            ProgressbarTextLabel.Text = text
             ProgressbarTextLabel.Refresh()
         Catch
 
@@ -280,10 +280,10 @@ Public Class Main
 
 #Region "MenuStrip without subitems"
     Private Sub OpenDTB(ByVal sender As Object, ByVal e As EventArgs) Handles OpenDatabaseToolStripMenuItem.Click
-        Dim myFifaDir As String = xorString(New Byte() {75, 92, 120})
-        myFifaDir = ChooseFifaDir() 'set databasefolder to opened db
-        If Not myFifaDir = "" Then
-            Database.filename = myFifaDir
+        Dim myFifaFile As String = xorString(New Byte() {75, 92, 120})
+        myFifaFile = ChooseFifaFile() 'set databasefile to opened db
+        If Not myFifaFile = "" Then
+            Database.filename = myFifaFile
             OpenDatabaseToolStripMenuItem.Enabled = False
             Try
                 Database.fifadblesen()
@@ -300,7 +300,7 @@ Public Class Main
         End If
 
     End Sub
-    Private Function ChooseFifaDir() As String
+    Private Function ChooseFifaFile() As String
         Try
             OpenFileDialog1.Filter = xorString(New Byte() {129, 54, 40, 57, 30, 33, 42, 134, 51, 46, 50, 40, 39, 52, 42, 39, 52, 41, 134, 51, 36, 83, 87, 80})
             OpenFileDialog1.FileName = "" 'controls the default filename
@@ -330,7 +330,7 @@ Public Class Main
         End Try
     End Sub
 
-    Private Sub QuitMoji(ByVal sender As Object, ByVal e As EventArgs) Handles QuitToolStripMenuItem.Click
+    Private Sub QuitProgram(ByVal sender As Object, ByVal e As EventArgs) Handles QuitToolStripMenuItem.Click
         Me.Close()
     End Sub
 
