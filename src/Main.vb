@@ -393,17 +393,16 @@ Public Class Main
             Dim columnnames As String = ""
             Dim columntype As String = ""
             Dim columnsplit As String = ""
-            TabIndex = TabListBox.SelectedIndex
             Dim TextTable As String = xorString(New Byte() {123, 139, 255, 2, 223, 194, 219, 218, 217, 142, 178, 236, 251, 239, 173, 172, 173, 175, 172, 172, 169, 169, 172, 172, 176, 172, 237}) + TabListBox.SelectedItem.ToString + xorString(New Byte() {5, 5, 5, 10, 7, 3, 7, 7, 10, 22})
-            For TabuifSc = 0 To Database.tbsettings(Database.sortorder(TabListBox.SelectedIndex)).feldanzahl - 1
-                columnnames = Database.tbsettings(Database.sortorder(TabIndex)).fields(Database.tbsettings(Database.sortorder(TabIndex)).sortorder(TabuifSc)).name
-                Dim typeid As Integer = Database.tbsettings(Database.sortorder(TabIndex)).fields(Database.tbsettings(Database.sortorder(TabIndex)).sortorder(TabuifSc)).typeid
+            For column = 0 To Database.tbsettings(Database.sortorder(TabListBox.SelectedIndex)).feldanzahl - 1
+                columnnames = Database.tbsettings(Database.sortorder(TabListBox.SelectedIndex)).fields(Database.tbsettings(Database.sortorder(TabListBox.SelectedIndex)).sortorder(column)).name
+                Dim typeid As Integer = Database.tbsettings(Database.sortorder(TabListBox.SelectedIndex)).fields(Database.tbsettings(Database.sortorder(TabListBox.SelectedIndex)).sortorder(column)).typeid
                 If typeid = 0 Then
                     columntype = xorString(New Byte() {114})
                 Else
                     columntype = xorString(New Byte() {12})
                 End If
-                If TabuifSc = Database.tbsettings(Database.sortorder(TabListBox.SelectedIndex)).feldanzahl - 1 Then
+                If column = Database.tbsettings(Database.sortorder(TabListBox.SelectedIndex)).feldanzahl - 1 Then
                     columnsplit = ""
                 Else
                     columnsplit = xorString(New Byte() {15})
@@ -419,13 +418,13 @@ Public Class Main
             TextWriter.WriteLine(TextTable)
             For inhaltzeile = 0 To Database.tbsettings(Database.sortorder(TabListBox.SelectedIndex)).inhaltanzahl - 1
                 TextTable = xorString(New Byte() {134, 137, 143, 189, 134, 253, 214, 207, 224, 214, 254, 217, 192})
-                For feldazufZeile = 0 To Database.tbsettings(Database.sortorder(TabListBox.SelectedIndex)).feldanzahl - 1
-                    If feldazufZeile = Database.tbsettings(Database.sortorder(TabListBox.SelectedIndex)).feldanzahl - 1 Then
+                For feldaufZeile = 0 To Database.tbsettings(Database.sortorder(TabListBox.SelectedIndex)).feldanzahl - 1
+                    If feldaufZeile = Database.tbsettings(Database.sortorder(TabListBox.SelectedIndex)).feldanzahl - 1 Then
                         columnsplit = ""
                     Else
                         columnsplit = xorString(New Byte() {17})
                     End If
-                    Dim InhaltZwischen As String = Database.getelement(TabIndex, feldazufZeile, inhaltzeile)
+                    Dim InhaltZwischen As String = Database.getelement(TabListBox.SelectedIndex, feldaufZeile, inhaltzeile)
                     InhaltZwischen = InhaltZwischen.Replace(xorString(New Byte() {33, 57}), xorString(New Byte() {32, 46}))
 
                     TextTable = TextTable + xorString(New Byte() {215}) + InhaltZwischen + xorString(New Byte() {94}) + columnsplit
@@ -465,22 +464,21 @@ Public Class Main
             TextWriter.WriteLine("")
             TextWriter.WriteLine("")
 
-            For tabuffirst = 0 To Database.tabanzahl - 1 'every table repeat
-                TextWriter.WriteLine(xorString(New Byte() {118, 151, 244, 21, 218, 198}) + Database.tbsettings(Database.sortorder(tabuffirst)).name + xorString(New Byte() {13, 48}))
+            For table = 0 To Database.tabanzahl - 1 'every table repeat
+                TextWriter.WriteLine(xorString(New Byte() {118, 151, 244, 21, 218, 198}) + Database.tbsettings(Database.sortorder(table)).name + xorString(New Byte() {13, 48}))
                 Dim columnnames As String = ""
                 Dim columntype As String = ""
                 Dim columnsplit As String = ""
-                TabIndex = tabuffirst
-                Dim TextTable As String = xorString(New Byte() {139, 141, 158, 185, 183, 174, 175, 174, 141, 172, 175, 175, 172, 141, 180, 169, 164, 141, 167, 162, 160, 171, 180}) + Database.tbsettings(Database.sortorder(tabuffirst)).name + xorString(New Byte() {102, 33})
-                For TabuifSc = 0 To Database.tbsettings(Database.sortorder(tabuffirst)).feldanzahl - 1
-                    columnnames = Database.tbsettings(Database.sortorder(TabIndex)).fields(Database.tbsettings(Database.sortorder(TabIndex)).sortorder(TabuifSc)).name
-                    Dim typeid As Integer = Database.tbsettings(Database.sortorder(TabIndex)).fields(Database.tbsettings(Database.sortorder(TabIndex)).sortorder(TabuifSc)).typeid
+                Dim TextTable As String = xorString(New Byte() {139, 141, 158, 185, 183, 174, 175, 174, 141, 172, 175, 175, 172, 141, 180, 169, 164, 141, 167, 162, 160, 171, 180}) + Database.tbsettings(Database.sortorder(table)).name + xorString(New Byte() {102, 33})
+                For column = 0 To Database.tbsettings(Database.sortorder(table)).feldanzahl - 1
+                    columnnames = Database.tbsettings(Database.sortorder(table)).fields(Database.tbsettings(Database.sortorder(table)).sortorder(column)).name
+                    Dim typeid As Integer = Database.tbsettings(Database.sortorder(table)).fields(Database.tbsettings(Database.sortorder(table)).sortorder(column)).typeid
                     If typeid = 0 Then
                         columntype = xorString(New Byte() {119})
                     Else
                         columntype = xorString(New Byte() {155})
                     End If
-                    If TabuifSc = Database.tbsettings(Database.sortorder(tabuffirst)).feldanzahl - 1 Then
+                    If column = Database.tbsettings(Database.sortorder(table)).feldanzahl - 1 Then
                         columnsplit = ""
                     Else
                         columnsplit = xorString(New Byte() {22})
@@ -493,17 +491,17 @@ Public Class Main
                 TextWriter.WriteLine(xorString(New Byte() {216, 167, 214, 211, 219, 215, 139, 235, 217, 204, 212, 216, 205}))
                 TextWriter.WriteLine("")
                 TextWriter.WriteLine(TextTable)
-                For inhaltzeile = 0 To Database.tbsettings(Database.sortorder(tabuffirst)).inhaltanzahl - 1
+                For inhaltzeile = 0 To Database.tbsettings(Database.sortorder(table)).inhaltanzahl - 1
                     TextTable = xorString(New Byte() {135, 136, 141, 172, 173, 244, 205, 200, 221, 205, 245, 200, 193, 208, 205, 254, 200, 203, 208, 205})
-                    For feldazufZeile = 0 To Database.tbsettings(Database.sortorder(tabuffirst)).feldanzahl - 1
-                        If feldazufZeile = Database.tbsettings(Database.sortorder(tabuffirst)).feldanzahl - 1 Then
+                    For feldaufZeile = 0 To Database.tbsettings(Database.sortorder(table)).feldanzahl - 1
+                        If feldaufZeile = Database.tbsettings(Database.sortorder(table)).feldanzahl - 1 Then
                             columnsplit = ""
                         Else
                             columnsplit = xorString(New Byte() {22})
                         End If
-                        TextTable += xorString(New Byte() {239, 236, 254, 238, 202, 213, 217}) + Database.tbsettings(Database.sortorder(TabIndex)).fields(Database.tbsettings(Database.sortorder(TabIndex)).sortorder(feldazufZeile)).inhalt(inhaltzeile) + xorString(New Byte() {17}) + columnsplit
+                        TextTable += xorString(New Byte() {239, 236, 254, 238, 202, 213, 217}) + Database.tbsettings(Database.sortorder(table)).fields(Database.tbsettings(Database.sortorder(table)).sortorder(feldaufZeile)).inhalt(inhaltzeile) + xorString(New Byte() {17}) + columnsplit
                     Next
-                    If inhaltzeile = Database.tbsettings(Database.sortorder(tabuffirst)).inhaltanzahl - 1 Then
+                    If inhaltzeile = Database.tbsettings(Database.sortorder(table)).inhaltanzahl - 1 Then
                         columnsplit = xorString(New Byte() {206})
                     Else
                         columnsplit = xorString(New Byte() {214})
