@@ -134,9 +134,9 @@ Public Class Main
     Function inetReadFile(ByVal sURL As String) As String
 
         Try
-            Dim myHttpCtrlrequest As System.Net.WebRequest = System.Net.WebRequest.Create(sURL)
-            myHttpCtrlrequest.Method = System.Net.WebRequestMethods.Http.Get
-            Dim myHttpWebresponse As System.Net.WebResponse = myHttpCtrlrequest.GetResponse()
+            Dim myHttpWebrequest As System.Net.WebRequest = System.Net.WebRequest.Create(sURL)
+            myHttpWebrequest.Method = System.Net.WebRequestMethods.Http.Get
+            Dim myHttpWebresponse As System.Net.WebResponse = myHttpWebrequest.GetResponse()
             Dim myStreamReader As System.IO.StreamReader = New System.IO.StreamReader(myHttpWebresponse.GetResponseStream(), System.Text.Encoding.Default)
             Dim myPageHtml As String = myStreamReader.ReadToEnd()
             'Close the StreamReader object
@@ -152,13 +152,11 @@ Public Class Main
         End Try
         Return 0
     End Function 'connects and gets string 
-    Private Sub URLConnectandSaveFile(ByVal orig_url As String, ByVal e As String, ByVal CurrentDirectory As String)
+    Private Sub URLConnectandSaveFile(ByVal orig_url As String, ByVal filename As String, ByVal CurrentDirectory As String)
         Dim ByteArray(1024) As Byte    'temporary byte array.
         Dim BytesRead As Integer
-        Dim totaldownloadsize As Integer = 1
-        Dim status As String
+        Dim lastmodified As String
         Dim fls As System.IO.FileStream
-        Dim ii As Integer = 0
 
         'create a Web request based on the URL
         Dim webReq As Net.HttpWebRequest = _
@@ -171,21 +169,13 @@ Public Class Main
         If Not IO.Directory.Exists(CurrentDirectory) Then
             MkDir(CurrentDirectory)
         End If
-        status = webResp.LastModified
+        lastmodified = webResp.LastModified
 
-        If Not System.IO.File.GetCreationTime(CurrentDirectory + Path.DirectorySeparatorChar + e) = CDate(status) Or Not System.IO.File.Exists(CurrentDirectory + Path.DirectorySeparatorChar + e) Then
-            fls = New FileStream(CurrentDirectory + Path.DirectorySeparatorChar + e, FileMode.Create)
+        If Not System.IO.File.GetCreationTime(CurrentDirectory + Path.DirectorySeparatorChar + filename) = CDate(lastmodified) Or Not System.IO.File.Exists(CurrentDirectory + Path.DirectorySeparatorChar + filename) Then
+            fls = New FileStream(CurrentDirectory + Path.DirectorySeparatorChar + filename, FileMode.Create)
             Dim instream As BinaryReader = New BinaryReader(webResp.GetResponseStream())
             Dim outstream As BinaryWriter = New BinaryWriter(fls)
             Do
-                totaldownloadsize += 1
-                If ii > 131 Then
-                    ii = 0
-                End If
-                If totaldownloadsize >= 37 Then
-                    totaldownloadsize = 1
-                    ii += 1
-                End If
                 BytesRead = instream.Read(ByteArray, 0, 1024)
                 outstream.Write(ByteArray, 0, BytesRead)
             Loop While Not BytesRead = 0
@@ -193,7 +183,7 @@ Public Class Main
             outstream.Close() 'close file output stream
             instream.Close() 'close web response stream
             fls.Close()
-            System.IO.File.SetCreationTime(CurrentDirectory + Path.DirectorySeparatorChar + e, CDate(status))
+            System.IO.File.SetCreationTime(CurrentDirectory + Path.DirectorySeparatorChar + filename, CDate(lastmodified))
         End If
         webResp.Close()
     End Sub
@@ -525,12 +515,12 @@ Public Class Main
 #Region "Excel/Access export and more not working... >:( "
 
 
-    Private Sub ExportFiles(ByVal a As Object, ByVal e As Object)
-        Dim Inputstream As Stream = System.Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream(xorString(New Byte() {228, 137, 145, 109, 106, 106, 105, 138, 104, 105, 109, 104, 98, 162, 130, 130, 83, 97, 92, 94, 126, 110, 102, 97, 97, 123, 128, 108, 101, 109, 103, 138, 129, 127, 49, 16, 3, 8}) + e)
+    Private Sub ExportFiles(ByVal filename As Object, ByVal resourcename As Object)
+        Dim Inputstream As Stream = System.Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream(xorString(New Byte() {228, 137, 145, 109, 106, 106, 105, 138, 104, 105, 109, 104, 98, 162, 130, 130, 83, 97, 92, 94, 126, 110, 102, 97, 97, 123, 128, 108, 101, 109, 103, 138, 129, 127, 49, 16, 3, 8}) + resourcename)
         Dim outputstream As FileStream
         Dim SReader As StreamReader
         Dim SWriter As StreamWriter
-        outputstream = New FileStream(a, FileMode.CreateNew)
+        outputstream = New FileStream(filename, FileMode.CreateNew)
         SReader = New StreamReader(Inputstream, System.Text.Encoding.Default)
         SWriter = New StreamWriter(outputstream, System.Text.Encoding.Default)
         SWriter.Write(SReader.ReadToEnd)
